@@ -1,0 +1,16 @@
+''' <summary>
+''' Holds only its designer setup; no controls or handlers.
+''' </summary>
+Public Class frmPostoffice
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+End Class
