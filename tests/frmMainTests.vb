@@ -14,7 +14,7 @@ Public Class frmMainTests
         Directory.CreateDirectory(strFolder)
         File.WriteAllLines(Path.Combine(strFolder, "Postoffice.txt"), {"po1|po1|1", "po2|po2|1"}.Select(AddressOf Tabs))
         File.WriteAllLines(Path.Combine(strFolder, "Mailbox.txt"), {"po1|m1|-1||0|10|1", "po1|m2|500|fwd@x|1|20|0", "po2|m3|100||0|30|1"}.Select(AddressOf Tabs))
-        File.WriteAllLines(Path.Combine(strFolder, "AddressMap.txt"), {"po1|[SF:po1/m1]|0|a@po1", "po1|[SF:po1/m1]|0|b@po1", "po2|[SF:po2/m3]|0|c@po2"}.Select(AddressOf Tabs))
+        File.WriteAllLines(Path.Combine(strFolder, "AddressMap.txt"), {"po1|[SF:po1/m1]|0|a@po1", "po1|[SF:po1/m1]|0|b@po1"}.Select(AddressOf Tabs))
         Environment.SetEnvironmentVariable("MAILADMIN_DATA", strFolder)
     End Sub
 
