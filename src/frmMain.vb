@@ -54,6 +54,7 @@ Public Class frmMain
         Dim objItem As ListViewItem
 
         lvwItems.Items.Clear()
+        If lstItems.SelectedItem Is Nothing Then Exit Sub
 
         Dim objMailbox As New Mailbox
 
@@ -116,8 +117,8 @@ Public Class frmMain
         strInput = InputBox("What quota do you wish to set (-1 for unlimited)?", "Set Quota")
 
         ' Only a non-empty numeric entry is applied, and then to every mailbox of the selected
-        ' post office.
-        If Len(strInput) > 0 And IsNumeric(strInput) = True Then
+        ' post office; with none selected, nothing is.
+        If Len(strInput) > 0 And IsNumeric(strInput) = True And Not lstItems.SelectedItem Is Nothing Then
             With objMailbox
                 .Postoffice = lstItems.SelectedItem
                 .Mailbox = ""

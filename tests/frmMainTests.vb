@@ -83,6 +83,7 @@ Public Class frmMainTests
     <Fact>
     Public Sub ClickOnPostofficeListsItsMailboxes()
         Using frm As New frmMain
+            Assert.Empty(ClickPostoffice(frm, Nothing))
             Assert.Equal({"m1|Unlimited|Enabled|Disabled|a@po1,b@po1", "m2|500|Disabled|fwd@x|"}, ClickPostoffice(frm, "po1"))
         End Using
     End Sub
@@ -99,13 +100,14 @@ Public Class frmMainTests
     End Sub
 
     <Theory>
-    <InlineData("")>
-    <InlineData("abc")>
-    Public Sub QuotaThatIsEmptyOrNotANumberChangesNothing(ByVal strQuota As String)
+    <InlineData("po1", "")>
+    <InlineData("po1", "abc")>
+    <InlineData(Nothing, "250")>
+    Public Sub QuotaThatIsEmptyOrNotANumberOrWithNoPostofficeSelectedChangesNothing(ByVal strPostoffice As String, ByVal strQuota As String)
         Dim strBefore As String = File.ReadAllText(Path.Combine(strFolder, "Mailbox.txt"))
 
         Using frm As New frmMain
-            ClickPostoffice(frm, "po1")
+            ClickPostoffice(frm, strPostoffice)
             SetQuota(frm, strQuota)
         End Using
 
